@@ -1,4 +1,7 @@
-# Builds the program and its tests and runs the tests; from the project root, under xvfb-run -a.
+# Builds all, starts the stand-in for Google as the HTTP proxy, runs the tests. Under xvfb-run -a.
 set -e
+dotnet build stubs
+mono stubs/bin/Debug/net48/GoogleImages.exe 8089 stubs/pictures &
+trap "kill $!" EXIT
 dotnet build tests
-mono ${NUGET_PACKAGES:-$HOME/.nuget/packages}/xunit.runner.console/2.9.3/tools/net48/xunit.console.exe tests/bin/Debug/net48/Tests.dll
+http_proxy=http://localhost:8089 mono ${NUGET_PACKAGES:-$HOME/.nuget/packages}/xunit.runner.console/2.9.3/tools/net48/xunit.console.exe tests/bin/Debug/net48/Tests.dll
