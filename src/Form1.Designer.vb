@@ -50,6 +50,7 @@ Partial Class Form1
         'Column3
         '
         Me.Column3.HeaderText = "Описание"
+        Me.Column3.AutoSizeMode = System.Windows.Forms.DataGridViewAutoSizeColumnMode.Fill
         Me.Column3.Name = "Column3"
         '
         'Button1
