@@ -27,10 +27,12 @@ Module Module1
     End Function
     Function ReplaceSpecSimvol(text As String) As String
         ' & goes first so entities added later are not escaped twice.
-        Return text.Replace("&", "&amp;").Replace("<", "&lt;").Replace(">", "&gt;").Replace("""", "&quot;").Replace("'", "&#39;").Replace("/", "&amp;").Replace("\", "&amp;").Replace(":", "&amp;").Replace("*", "&amp;").Replace("?", "&amp;").Replace("|", "&amp;")
+        Return text.Replace("&", "&amp;").Replace("<", "&lt;").Replace(">", "&gt;").Replace("""", "&quot;").Replace("'", "&#39;").Replace("/", "&#47;").Replace("\", "&#92;").Replace(":", "&#58;").Replace("*", "&#42;").Replace("?", "&#63;").Replace("|", "&#124;")
     End Function
     Sub SaveImage(ByRef width As Integer, ByRef imgPath As String, ByRef imgName As String, pathOut As String)
-        Dim bmp As New Bitmap(Image.FromFile(imgPath))
+        Dim img As Image = Image.FromFile(imgPath)
+        Dim bmp As New Bitmap(img)
+        img.Dispose()
         Dim newWidth As New Integer
         Dim newHeight As New Integer
         newWidth = 300

@@ -40,7 +40,7 @@ Public Class Tests
     <Fact>
     Sub DeleteHtmlEscapesOnlyWhenAsked()
         Dim html As String = " <i>1 > 0 & 'a' ""b"" c/d < e "
-        Assert.Equal("1 &gt; 0 &amp; &#39;a&#39; &quot;b&quot; c&amp;d &lt; e", DeleteHtml(html, True))
+        Assert.Equal("1 &gt; 0 &amp; &#39;a&#39; &quot;b&quot; c&#47;d &lt; e", DeleteHtml(html, True))
         Assert.Equal("1 > 0 & 'a' ""b"" c/d < e", DeleteHtml(html))
     End Sub
 End Class
