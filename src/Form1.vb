@@ -18,6 +18,7 @@ Public Class Form1
             web.DownloadFile(found.Groups(1).Value, tempFile)
             Dim imgName As String = getMD5Hash(phrase) & ".jpg"
             SaveImage(300, tempFile, imgName, folder)
+            IO.File.Delete(tempFile)
             row.Cells(1).Value = imgName
             row.Cells(2).Value = DeleteHtml(found.Groups(2).Value, True)
         Next
