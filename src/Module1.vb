@@ -46,17 +46,17 @@ Module Module1
         g.DrawImage(bmp, New Rectangle(0, 0, newWidth, newHeight))
         g.Dispose()
         bmp.Dispose()
-        Dim jgpEncoder As Imaging.ImageCodecInfo = GetEncoder(ImageFormat.Jpeg)
+        Dim jpgEncoder As Imaging.ImageCodecInfo = GetEncoder(ImageFormat.Jpeg)
         Dim myEncoder As System.Drawing.Imaging.Encoder = System.Drawing.Imaging.Encoder.Quality
         Dim myEncoderParameters As New EncoderParameters(1)
         Dim myEncoderParameter As New EncoderParameter(myEncoder, 100L)
         myEncoderParameters.Param(0) = myEncoderParameter
         ' pathOut is joined as is, so it must end with a path separator.
-        bmpOut.Save(pathOut & imgName, jgpEncoder, myEncoderParameters)
+        bmpOut.Save(pathOut & imgName, jpgEncoder, myEncoderParameters)
         bmpOut.Dispose()
         myEncoderParameter.Dispose()
         myEncoderParameters.Dispose()
-        jgpEncoder = Nothing
+        jpgEncoder = Nothing
         myEncoder = Nothing
     End Sub
 
