@@ -33,12 +33,12 @@ Module Module1
         Dim img As Image = Image.FromFile(imgPath)
         Dim bmp As New Bitmap(img)
         img.Dispose()
-        Dim newWidth As New Integer
-        Dim newHeight As New Integer
+        Dim newWidth As Integer
+        Dim newHeight As Integer
         newWidth = 300
         ' Keeps the aspect ratio at a fixed 300-pixel width, e.g. 800x600 gives 600 / (800 / 300)
         ' = 225 rows, rounded on assignment.
-        newHeight = bmp.Height / (bmp.Width / 300)
+        newHeight = bmp.Height / (bmp.Width / newWidth)
         Dim bmpOut As New Bitmap(newWidth, newHeight)
         Dim g As Graphics
         g = Graphics.FromImage(bmpOut)
